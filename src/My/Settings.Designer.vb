@@ -317,6 +317,18 @@ Namespace My
                 Me("UseSafetyGap") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property LicensedTo() As String
+            Get
+                Return CType(Me("LicensedTo"),String)
+            End Get
+            Set
+                Me("LicensedTo") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
