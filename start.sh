@@ -10,6 +10,6 @@ need_display
 dotnet build src -nologo -v q
 start_stub
 echo "Licence and version service stand-in: $STUB_URL"
-config=src/bin/Debug/net48/RequestSlipGenerator.exe.config
-sed -i "s#<value>[^<]*webservices.asmx</value>#<value>$STUB_URL</value>#" "$config"
-MONO_IOMAP=all mono src/bin/Debug/net48/RequestSlipGenerator.exe "$@"
+program=src/bin/Debug/net48/RequestSlipGenerator.exe
+sed -i "s#<value>[^<]*webservices.asmx</value>#<value>$STUB_URL</value>#" "$program.config"
+MONO_IOMAP=all mono "$program" "$@"

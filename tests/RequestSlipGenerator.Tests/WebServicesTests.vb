@@ -5,8 +5,11 @@ Imports Request_Slip_Generator.com.galriro.www
 ''' </summary>
 Public Class WebServicesTests
 
-    Private Function Client() As WebServices
+    Public Sub New()
         ResetState()
+    End Sub
+
+    Private Function Client() As WebServices
         Dim service As New WebServices()
         service.Url = StubUrl
         Return service
@@ -80,7 +83,6 @@ Public Class WebServicesTests
 
     <Fact>
     Public Sub LocalhostUrlTurnsDefaultCredentialsOnUntilTheUrlMovesAway()
-        ResetState()
         My.Settings(UrlSetting) = "http://localhost:8080/webservices/webservices.asmx"
         Dim implicit As New WebServices()
         Assert.True(implicit.UseDefaultCredentials)
