@@ -483,7 +483,7 @@ Partial Class frmEdit
         Me.lblSPP.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSPP.Location = New System.Drawing.Point(384, 176)
         Me.lblSPP.Name = "lblSPP"
-        Me.lblSPP.Size = New System.Drawing.Size(74, 13)
+        Me.lblSPP.Size = New System.Drawing.Size(74, 20)
         Me.lblSPP.TabIndex = 8
         Me.lblSPP.Text = "lblSPP"
         Me.lblSPP.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -71,6 +71,7 @@ Public Class EditFormTests
         form.tcMain.SelectedIndex = 1
 
         Assert.Equal("18", form.lblSPP.Text)
+        Assert.True(form.lblSPP.Height >= form.lblSPP.PreferredHeight)
     End Sub
 
     <Fact>
