@@ -161,18 +161,19 @@ Public Class frmEdit
 
         ' The grid is drawn straight onto the panel rather than in a Paint handler. That is why it
         ' is redrawn each time a trackbar scrolls or the Layout tab is chosen.
-        panelSTFpreview.CreateGraphics().Clear(Color.White)
-        Dim pen1 As New Pen(Color.DarkGray, 1)
-        Dim x As Integer
+        Using previewGraphics As Graphics = panelSTFpreview.CreateGraphics(), pen1 As New Pen(Color.DarkGray, 1)
+            previewGraphics.Clear(Color.White)
+            Dim x As Integer
 
 
-        For x = 1 To rowCount - 1
-            panelSTFpreview.CreateGraphics().DrawLine(pen1, 0, x * slipHeight, panelSTFpreview.Width, x * slipHeight)
-        Next
+            For x = 1 To rowCount - 1
+                previewGraphics.DrawLine(pen1, 0, x * slipHeight, panelSTFpreview.Width, x * slipHeight)
+            Next
 
-        For x = 1 To colCount - 1
-            panelSTFpreview.CreateGraphics().DrawLine(pen1, x * slipWidth, 0, x * slipWidth, panelSTFpreview.Height)
-        Next
+            For x = 1 To colCount - 1
+                previewGraphics.DrawLine(pen1, x * slipWidth, 0, x * slipWidth, panelSTFpreview.Height)
+            Next
+        End Using
 
         lblSPP.Text = (rowCount * colCount).ToString
 
