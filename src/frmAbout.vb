@@ -58,7 +58,7 @@ Public Class frmAbout
 
         ' With a 70-pixel panel and 100-pixel text, each tick moves Top up by one pixel. At -101
         ' it resets to 70, giving a continuous loop of 171 ticks.
-        If txtCredits.Top < 0 - txtCredits.Height Then
+        If txtCredits.Top < -txtCredits.Height Then
             txtCredits.Top = panelCredits.Height
         End If
 
