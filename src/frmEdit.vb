@@ -190,12 +190,12 @@ Public Class frmEdit
     Private Sub cmdRestorePageDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRestorePageDefaults.Click
         ' The defaults are 8.5 by 11 inch paper with quarter-inch margins. Only the text boxes
         ' change here; settings change only on OK.
-        txtPageSizeWidth.Text = (8.5)
-        txtPageSizeHeight.Text = (11)
-        txtPageMarginTop.Text = (0.25)
-        txtPageMarginBottom.Text = (0.25)
-        txtPageMarginLeft.Text = (0.25)
-        txtPageMarginRight.Text = (0.25)
+        txtPageSizeWidth.Text = 8.5
+        txtPageSizeHeight.Text = 11
+        txtPageMarginTop.Text = 0.25
+        txtPageMarginBottom.Text = 0.25
+        txtPageMarginLeft.Text = 0.25
+        txtPageMarginRight.Text = 0.25
 
     End Sub
 
